@@ -1,0 +1,41 @@
+Public Class DetalleSistema
+    Dim vCodigo, vNombre As String
+    Public Property CodigoSistema() As String
+        Get
+            Return vCodigo
+        End Get
+        Set(ByVal Value As String)
+            vCodigo = Value
+        End Set
+    End Property
+    Public Property NombreSistema() As String
+        Get
+            Return vNombre
+        End Get
+        Set(ByVal Value As String)
+            vNombre = Value
+        End Set
+    End Property
+    Dim vUbicacion As String
+    Public Property Ubicacion() As String
+        Get
+            Return vUbicacion
+        End Get
+        Set(ByVal Value As String)
+            vUbicacion = Value
+        End Set
+    End Property
+    Private Shared dm As System.Collections.ArrayList
+    ''' <summary>
+    ''' Each new instance adds itself to the shared list, so constructing a record also keeps it
+    ''' referenced there.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+        ' The shared list is created on the first construction.
+        If dm Is Nothing Then
+            dm = New System.Collections.ArrayList
+        End If
+        dm.Add(Me)
+    End Sub
+End Class
