@@ -1,0 +1,74 @@
+Imports System.Reflection
+Imports System.Xml
+
+' Los trabajos de la ventana "Update", por su propio código; la ventana se muestra: hace falta una pantalla.
+Public Class ActualizarSistemasTests
+
+    Private Shared ReadOnly Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+    Private Shared ReadOnly Configuracion As String = Path.Combine(Path.GetDirectoryName(GetType(ActualizarSistemas).Assembly.Location), "Elrivo.xml")
+
+    Private Shared Function Llamar(ByVal f As ActualizarSistemas, ByVal metodo As String, ByVal ParamArray args() As Object) As Object
+        Return GetType(ActualizarSistemas).GetMethod(metodo, Privado).Invoke(f, args)
+    End Function
+
+    Private Shared Function Direccion(ByVal f As ActualizarSistemas) As String
+        Return GetType(ActualizarSistemas).GetField("direccionPagina", Privado).GetValue(f)
+    End Function
+
+    Private Shared Function Detalle(ByVal f As ActualizarSistemas, ByVal n As Integer) As DetalleSistema
+        Return f.Controls("CheckBox" & n).Tag
+    End Function
+
+    <Fact>
+    Public Sub AlMostrarseLeeCadaSistemaYLaDireccionDeElrivoXml()
+        Dim xml As New XmlDocument()
+        xml.Load(Configuracion)
+        Dim sistemas As XmlNodeList = xml.SelectNodes("/configuration/Sistemas/add")
+        Assert.Equal(14, sistemas.Count)
+        Using f As New ActualizarSistemas
+            f.Show()
+            For Each nodo As XmlElement In sistemas
+                Dim d As DetalleSistema = Detalle(f, CInt(nodo.GetAttribute("codigo")))
+                Assert.Equal(nodo.GetAttribute("codigo"), d.CodigoSistema)
+                Assert.Equal(nodo.GetAttribute("nombre"), d.NombreSistema)
+                Assert.Equal(nodo.GetAttribute("ubicacion"), d.Ubicacion)
+            Next
+            Assert.Equal("IntegracionContable", Detalle(f, 7).NombreSistema)
+            Assert.Equal(xml.SelectSingleNode("/configuration/Direccion/add/@direccion").Value, Direccion(f))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerificarRechazaSinSistemaMarcadoYAceptaUno()
+        Using f As New ActualizarSistemas
+            f.Show()
+            Assert.False(Llamar(f, "Verificar"))
+            CType(f.Controls("CheckBox14"), CheckBox).Checked = True
+            Assert.True(Llamar(f, "Verificar"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EstablecerUbicacionGuardaLaCarpetaDeUnSistemaEnElrivoXml()
+        Dim original As String = File.ReadAllText(Configuracion)
+        Dim antes As New List(Of String)
+        Try
+            Using f As New ActualizarSistemas
+                f.Show()
+                For n As Integer = 1 To 14
+                    antes.Add(Detalle(f, n).Ubicacion)
+                Next
+                Llamar(f, "grabarUbicacion", "/tmp/NuevaUbicacion", "03")
+            End Using
+            Using f As New ActualizarSistemas
+                f.Show()
+                For n As Integer = 1 To 14
+                    Assert.Equal(If(n = 3, "/tmp/NuevaUbicacion", antes(n - 1)), Detalle(f, n).Ubicacion)
+                Next
+            End Using
+        Finally
+            File.WriteAllText(Configuracion, original)
+        End Try
+    End Sub
+
+End Class
