@@ -71,4 +71,48 @@ Public Class ActualizarSistemasTests
         End Try
     End Sub
 
+    ' Solo en Release: Procesar descomprime con el UnRar de la carpeta del sistema (stubs/UnRar),
+    ' el servidor es stubs/servidor servido por python3 en la dirección de Elrivo.xml.
+    <Fact>
+    Public Sub ProcesarDescargaElSistemaYLoDescomprimeEnSuCarpeta()
+        Dim raiz As String = AppContext.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(raiz, "stubs"))
+            raiz = Path.GetDirectoryName(raiz.TrimEnd("/"c))
+        Loop
+        Dim carpeta As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(carpeta)
+        File.Copy(Path.Combine(raiz, "stubs", "UnRar"), Path.Combine(carpeta, "UnRar"))
+        Using f As New ActualizarSistemas
+            f.Show()
+            Dim servidor As New Uri(Direccion(f))
+            Dim http As Process = Process.Start(New ProcessStartInfo("python3", "-m http.server " & servidor.Port & " --bind " & servidor.Host & " --directory " & Path.Combine(raiz, "stubs", "servidor")) With {.UseShellExecute = False})
+            Try
+                For i As Integer = 1 To 100
+                    Try
+                        Using c As New Net.Sockets.TcpClient(servidor.Host, servidor.Port)
+                        End Using
+                        Exit For
+                    Catch ex As Net.Sockets.SocketException
+                        Threading.Thread.Sleep(100)
+                    End Try
+                Next
+                Dim d As DetalleSistema = Detalle(f, 1)
+                d.Ubicacion = carpeta
+                Llamar(f, "Procesar", d)
+                Dim texto As String = Path.Combine(carpeta, d.NombreSistema + ".txt")
+                For i As Integer = 1 To 100
+                    If File.Exists(texto) Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+                Threading.Thread.Sleep(500)
+                Assert.True(File.Exists(Path.Combine(carpeta, d.NombreSistema + ".rar")))
+                Assert.True(File.Exists(texto))
+                Assert.False(File.Exists(Path.Combine(carpeta, "logo.jpg")))
+            Finally
+                http.Kill()
+                Directory.Delete(carpeta, True)
+            End Try
+        End Using
+    End Sub
+
 End Class
