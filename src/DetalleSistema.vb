@@ -25,14 +25,13 @@ Public Class DetalleSistema
             vUbicacion = Value
         End Set
     End Property
-    Private Shared dm As System.Collections.ArrayList
+    Private dm As System.Collections.ArrayList
     ''' <summary>
-    ''' Each new instance adds itself to the shared list, so constructing a record also keeps it
-    ''' referenced there.
+    ''' Each new instance adds itself to its own list, which is released with the record.
     ''' </summary>
     Public Sub New()
         MyBase.New()
-        ' The shared list is created on the first construction.
+        ' The list is created on construction.
         If dm Is Nothing Then
             dm = New System.Collections.ArrayList
         End If

@@ -35,6 +35,15 @@ Public Class ActualizarSistemasTests
             Next
             Assert.Equal("IntegracionContable", Detalle(f, 7).NombreSistema)
             Assert.Equal(xml.SelectSingleNode("/configuration/Direccion/add/@direccion").Value, Direccion(f))
+            ' Al leerlos de nuevo, los sistemas anteriores se liberan (la referencia se toma en otro hilo: Mono recorre la pila de este).
+            Dim anterior As WeakReference = Nothing
+            Dim hilo As New Threading.Thread(Sub() anterior = New WeakReference(Detalle(f, 1)))
+            hilo.Start()
+            hilo.Join()
+            Llamar(f, "leerUbicaciones")
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+            Assert.False(anterior.IsAlive)
         End Using
     End Sub
 
