@@ -150,6 +150,8 @@ Partial Public Class ActualizarSistemas
                 Else
                     MsgBox("No existen actualizaciones disponibles", MsgBoxStyle.Information, "Update")
                 End If
+            Catch ex As System.Net.WebException When ex.Status = WebExceptionStatus.ProtocolError AndAlso CType(ex.Response, HttpWebResponse).StatusCode = HttpStatusCode.NotFound
+                MsgBox("No existen actualizaciones disponibles", MsgBoxStyle.Information, "Update")
             Catch ex As System.Net.WebException
                 MsgBox(ex.ToString)
             Finally
