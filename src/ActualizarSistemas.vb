@@ -21,7 +21,7 @@ Partial Public Class ActualizarSistemas
 
     End Sub
 
-    Private Sub _Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ActualizarSistemas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Limpiar()
         leerUbicaciones()
         Me.SetTopLevel(True)
