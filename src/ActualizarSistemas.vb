@@ -91,7 +91,6 @@ Partial Public Class ActualizarSistemas
                     If c.Checked = True Then
                         Dim d As DetalleSistema
                         d = c.Tag
-                        Dim entrada As String = d.CodigoSistema + d.NombreSistema + d.Ubicacion
                         Procesar(d)
                     End If
                 Catch ex As Exception
@@ -159,7 +158,6 @@ Partial Public Class ActualizarSistemas
             End Try
         Catch ex As System.Exception
             MsgBox(ex.ToString)
-        Finally
         End Try
 
     End Sub
@@ -167,12 +165,6 @@ Partial Public Class ActualizarSistemas
 #End Region
 
 #Region "Menu Contextual"
-    Private Sub ContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu1.Popup
-        Dim cm As ContextMenu = sender
-        Dim checkbox As CheckBox = cm.SourceControl
-        Dim d As DetalleSistema = checkbox.Tag
-    End Sub
-
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Dim mi As MenuItem = sender
         Dim checkbox As CheckBox = mi.GetContextMenu.SourceControl
