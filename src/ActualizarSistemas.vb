@@ -184,12 +184,10 @@ Partial Public Class ActualizarSistemas
     End Sub
 
     Private Sub leerUbicaciones()
-        Dim Entry As System.Reflection.Assembly = GetExecutingAssembly()
         'Obtener la ruta completa del ejecutable
-        Dim mainEXE As String = Entry.Location
-        Dim strPath As String = mainEXE
+        Dim mainEXE As String = GetExecutingAssembly().Location
         'Obtener solo el directorio del ejecutable
-        strPath = Path.GetDirectoryName(mainEXE)
+        Dim strPath As String = Path.GetDirectoryName(mainEXE)
 
         Dim archivoConfiguracion As New IO.FileInfo(strPath + "\Elrivo.xml")
         Dim xmlDoc As New System.Xml.XmlDocument()
@@ -283,12 +281,10 @@ Partial Public Class ActualizarSistemas
     End Sub
 
     Private Sub grabarUbicacion(ByVal ubicacion As String, ByVal codigoSistema As String)
-        Dim Entry As System.Reflection.Assembly = GetExecutingAssembly()
         'Obtener la ruta completa del ejecutable
-        Dim mainEXE As String = Entry.Location
-        Dim strPath As String = mainEXE
+        Dim mainEXE As String = GetExecutingAssembly().Location
         'Obtener solo el directorio del ejecutable
-        strPath = Path.GetDirectoryName(mainEXE)
+        Dim strPath As String = Path.GetDirectoryName(mainEXE)
 
         Dim archivoConfiguracion As New IO.FileInfo(strPath + "\Elrivo.xml")
         Dim xmlDoc As New System.Xml.XmlDocument()
