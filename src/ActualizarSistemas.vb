@@ -9,7 +9,7 @@ Imports System.IO
 Partial Public Class ActualizarSistemas
 
     Dim direccionPagina As String
-    Dim aux As Int32
+    Dim cantidadSistemas As Int32
 
     Public Sub New()
         MyBase.New()
@@ -54,17 +54,17 @@ Partial Public Class ActualizarSistemas
                 End Try
             End If
         Next ctl
-        aux = 0
+        cantidadSistemas = 0
         Me.ProgressBar1.Value = 0
     End Sub
 
     Private Function Verificar() As Boolean
         Dim ctl As Control
         Dim cont As Int32 = 0
-        aux = 0
+        cantidadSistemas = 0
         For Each ctl In Me.Controls
             If ctl.GetType.Equals(GetType(CheckBox)) = True Then
-                aux = aux + 1
+                cantidadSistemas = cantidadSistemas + 1
                 Try
                     Dim c As CheckBox
                     c = ctl
@@ -140,8 +140,8 @@ Partial Public Class ActualizarSistemas
                     datosWeb.DownloadFile(ubicacionPagina, ubicacion)
                     #If Not Debug Then
                         Try
-                            Dim e As String = Chr(34) & dir & "\UnRar" & Chr(34) & " e -ep -o+ " & Chr(34) & ubicacion & Chr(34) & " " & Chr(34) & dir & Chr(34) & "  -x*.jpg"
-                            Shell(e, AppWinStyle.Hide, False)
+                            Dim comando As String = Chr(34) & dir & "\UnRar" & Chr(34) & " e -ep -o+ " & Chr(34) & ubicacion & Chr(34) & " " & Chr(34) & dir & Chr(34) & "  -x*.jpg"
+                            Shell(comando, AppWinStyle.Hide, False)
                         Catch ex As Exception
                             MsgBox(ex.ToString)
                         End Try
