@@ -25,16 +25,4 @@ Public Class DetalleSistema
             vUbicacion = Value
         End Set
     End Property
-    Private instancias As System.Collections.ArrayList
-    ''' <summary>
-    ''' Each new instance adds itself to its own list, which is released with the record.
-    ''' </summary>
-    Public Sub New()
-        MyBase.New()
-        ' The list is created on construction.
-        If instancias Is Nothing Then
-            instancias = New System.Collections.ArrayList
-        End If
-        instancias.Add(Me)
-    End Sub
 End Class
